@@ -35,7 +35,6 @@ Partial Class frmMain
         '
         'btnExit
         '
-        Me.btnExit.ItemData = "0"
         Me.btnExit.Tag = "0"
         Me.btnExit.Text = "Exit"
         '
@@ -55,13 +54,11 @@ Partial Class frmMain
         '
         'btnLoad
         '
-        Me.btnLoad.ItemData = "1"
         Me.btnLoad.Tag = "1"
         Me.btnLoad.Text = "Load"
         '
         'btnSave
         '
-        Me.btnSave.ItemData = "2"
         Me.btnSave.Tag = "2"
         Me.btnSave.Text = "Save"
         '

@@ -13,7 +13,7 @@ Public Class frmMain
     Private m_oDS As DataSet
 
     ''' <summary>
-    ''' Values 0, 1 and 2 must match the ItemData strings on the Exit, Load and Save toolbar
+    ''' Values 0, 1 and 2 must match the Tag strings on the Exit, Load and Save toolbar
     ''' buttons.
     ''' </summary>
     Private Enum meBtn
@@ -24,7 +24,6 @@ Public Class frmMain
 
     <STAThread()> _
     Public Shared Sub Main()
-        System.Threading.Thread.CurrentThread.ApartmentState = System.Threading.ApartmentState.STA
         Application.Run(New frmMain())
     End Sub
 
@@ -47,7 +46,7 @@ Public Class frmMain
     End Sub
 
     Private Sub tlb_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlb.ButtonClick
-        Select Case e.Button.ItemData
+        Select Case e.Button.Tag
             Case meBtn.meBtn_Exit
                 Me.Dispose()
 
