@@ -65,6 +65,7 @@ Partial Class frmMain
         'grdData
         '
         Me.grdData.DataMember = ""
+        Me.grdData.Enabled = False
         Me.grdData.Location = New System.Drawing.Point(0, 45)
         Me.grdData.Name = "grdData"
         Me.grdData.Size = New System.Drawing.Size(624, 368)

@@ -68,6 +68,7 @@ Public Class frmMain
         ' Replaces the whole data set, so any unsaved edits are discarded.
         m_oDS = oBO.GetData()
         grdData.DataSource = m_oDS.Tables("Customer")
+        grdData.Enabled = True
 
         oBO = Nothing
 
