@@ -28,7 +28,7 @@ Namespace BusinessServices
 
             nRows = oDA.Update(oDS, "Customer")
 
-            Return CStr(nRows) & " rows saved to the database."
+            Return nRows & " rows saved to the database."
 
         End Function
 

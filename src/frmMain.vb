@@ -94,7 +94,7 @@ Public Class frmMain
         oDSChanges = m_oDS.GetChanges
 
         ' Counts only the first table, so three edited rows reads "these 3 rows".
-        sMsg = "Are you sure you want to save these " & CStr(oDSChanges.Tables(0).Rows.Count) & " rows to the database?"
+        sMsg = "Are you sure you want to save these " & oDSChanges.Tables(0).Rows.Count & " rows to the database?"
 
         nRet = MsgBox(sMsg, MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Save Records")
 
@@ -108,7 +108,7 @@ Public Class frmMain
                     LoadData()
 
                 Catch eXcp As Exception
-                    sMsg = "Error saving data." & vbCrLf & vbCrLf & eXcp.Message.ToString()
+                    sMsg = "Error saving data." & vbCrLf & vbCrLf & eXcp.Message
 
                 Finally
                     ' Runs on both paths and shows either the text from SaveData or the error
